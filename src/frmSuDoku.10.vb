@@ -303,8 +303,8 @@ Partial Public Class frmSuDoku
 
     Private Sub frmSuDoku_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' Directory of the running assembly, taken from its CodeBase.
-        strProgramDirectory = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase.ToString)
+        ' Directory of the running assembly, taken from its file location.
+        strProgramDirectory = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
         flgFULL_VERSION_NO_REG_REQUIRED = False
         flgAlternateBranding = False
         strAlternate = "www.Handango.com"

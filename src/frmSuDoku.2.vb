@@ -31,8 +31,6 @@ Partial Public Class frmSuDoku
     Application.Run(New frmSuDoku())
   End Sub
 
-  Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
-
   ''' <summary>
   ''' Every field below is assigned before InitializeComponent, so the designer code and anything
   ''' it triggers already see these brushes, pens, fonts and arrays.
@@ -168,53 +166,6 @@ Partial Public Class frmSuDoku
     ' The base Dispose releases the form and the child controls it owns.
     MyBase.Dispose(disposing)
   End Sub
-
-  Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
-  Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
-  Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
-  Friend WithEvents MenuItem8 As System.Windows.Forms.MenuItem
-  Friend WithEvents MenuItem17 As System.Windows.Forms.MenuItem
-  Friend WithEvents MenuItem24 As System.Windows.Forms.MenuItem
-  Friend WithEvents MenuItem32 As System.Windows.Forms.MenuItem
-  Friend WithEvents MenuItem33 As System.Windows.Forms.MenuItem
-  Friend WithEvents MenuItem63 As System.Windows.Forms.MenuItem
-  Friend WithEvents MenuItem66 As System.Windows.Forms.MenuItem
-  Friend WithEvents MenuItem67 As System.Windows.Forms.MenuItem
-  Friend WithEvents MenuItem68 As System.Windows.Forms.MenuItem
-  Friend WithEvents MenuItem71 As System.Windows.Forms.MenuItem
-  Friend WithEvents MenuItem72 As System.Windows.Forms.MenuItem
-  Friend WithEvents MenuItem73 As System.Windows.Forms.MenuItem
-  Friend WithEvents MenuItem74 As System.Windows.Forms.MenuItem
-  Friend WithEvents MenuItem75 As System.Windows.Forms.MenuItem
-  Friend WithEvents MenuItem145 As System.Windows.Forms.MenuItem
-  Friend WithEvents MenuItem155 As System.Windows.Forms.MenuItem
-  Friend WithEvents MenuItem161 As System.Windows.Forms.MenuItem
-  Friend WithEvents MenuItem162 As System.Windows.Forms.MenuItem
-  Friend WithEvents MenuItem170 As System.Windows.Forms.MenuItem
-  Friend WithEvents fraRegister As System.Windows.Forms.Panel
-  Friend WithEvents lblRegInstructions2 As System.Windows.Forms.Label
-  Friend WithEvents lblRegInstructions As System.Windows.Forms.Label
-  Friend WithEvents txtRegistrationCode As System.Windows.Forms.TextBox
-  Friend WithEvents picSplash As System.Windows.Forms.PictureBox
-  Friend WithEvents fraInfo As System.Windows.Forms.Panel
-  Friend WithEvents timRandom As System.Windows.Forms.Timer
-  Friend WithEvents timTapAndHold As System.Windows.Forms.Timer
-  Friend WithEvents timFlashHint As System.Windows.Forms.Timer
-  Friend WithEvents timHighlight As System.Windows.Forms.Timer
-  Friend WithEvents timSolvedIt As System.Windows.Forms.Timer
-  Friend WithEvents mnuAlwaysSymmetrical As System.Windows.Forms.MenuItem
-  Friend WithEvents mnuSymANDAsym As System.Windows.Forms.MenuItem
-  Friend WithEvents mnuAlwaysAsymmetrical As System.Windows.Forms.MenuItem
-  Friend WithEvents mnuShowScoreAndRating As System.Windows.Forms.MenuItem
-  Friend WithEvents mnuShowTimer As System.Windows.Forms.MenuItem
-  Friend WithEvents mnuUndoSound As System.Windows.Forms.MenuItem
-  Friend WithEvents mnuHintControlsSound As System.Windows.Forms.MenuItem
-  Friend WithEvents mnuGridClickSound As System.Windows.Forms.MenuItem
-  Friend WithEvents mnuCloseSound As System.Windows.Forms.MenuItem
-  Friend WithEvents mnuTransformSound As System.Windows.Forms.MenuItem
-  Friend WithEvents mnuStartupSound As System.Windows.Forms.MenuItem
-  Friend WithEvents mnuColorCodeGameScore As System.Windows.Forms.MenuItem
-  Friend WithEvents mnuTimerShowsDays As System.Windows.Forms.MenuItem
 
 #End Region
 

@@ -435,7 +435,7 @@ Partial Public Class frmSuDoku
     End Sub
     Private Sub frmSuDoku_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         'Change in screen properties
-        strProgramDirectory = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase.ToString())
+        strProgramDirectory = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
         'Mode initialization
         Orientation.Tiny176x220 = False
         ' Square screens and the 176x220 screen use the landscape layout with 18-pixel cells,

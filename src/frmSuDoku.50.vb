@@ -133,7 +133,7 @@ Partial Public Class frmSuDoku
             Case Keys.Enter
                 ' The sound needs both the menu check and GridClickSoundOn. Enter plays
                 ' sfxPressDown and the arrows play sfxClickGrid.
-                If mnuSoundsOnOrOff.Checked = True And GridClickSoundOn = True Then
+                If mnuSoundsOnOrOff.Checked = True And Flags.GridClickSoundOn = True Then
                     Speaker1.playSound(sfxPressDown)
                 End If
                 ' These two timer changes run before the trial and finished checks, so they also
@@ -143,52 +143,52 @@ Partial Public Class frmSuDoku
                 If flgDisableSuDoku = True Then
                     ' The flag is raised only while the modal box is open and cleared once it
                     ' returns. Every MsgBox in this form is wrapped the same way.
-                    DeactivateCausedByMessageBox = True
+                    Flags.DeactivateCausedByMessageBox = True
                     MsgBox("Your trial of SuDoku is over. Please register to continue playing!", MsgBoxStyle.Information, "Trial Over")
-                    DeactivateCausedByMessageBox = False
+                    Flags.DeactivateCausedByMessageBox = False
                     Exit Sub
                 End If
-                If GameFinishedSuDokuComplete = True Then
-                    DeactivateCausedByMessageBox = True
+                If Flags.GameFinishedSuDokuComplete = True Then
+                    Flags.DeactivateCausedByMessageBox = True
                     MsgBox("This SuDoku is over. Please either create a new one or else enter your own.", MsgBoxStyle.Exclamation, "SuDoku")
-                    DeactivateCausedByMessageBox = False
+                    Flags.DeactivateCausedByMessageBox = False
                     Exit Sub
                 End If
                 ' A pending redraw is done before the cursor moves, so the cursor lands on an
                 ' up-to-date grid.
-                If GridNeedsARefresh = True Then
-                    GridNeedsARefresh = False
+                If Flags.GridNeedsARefresh = True Then
+                    Flags.GridNeedsARefresh = False
                     RefreshGridDisplay()
                 End If
                 ' Enter only toggles the mode. timSelector_Tick reads it to choose the
                 ' candidate-mode cursor images, so the cursor look changes on the next tick.
-                If EditCandidateMode = True Then
-                    EditCandidateMode = False
+                If Flags.EditCandidateMode = True Then
+                    Flags.EditCandidateMode = False
                 Else
-                    EditCandidateMode = True
+                    Flags.EditCandidateMode = True
                 End If
 
             Case Keys.Up 'Move Up
 
-                If mnuSoundsOnOrOff.Checked = True And GridClickSoundOn = True Then
+                If mnuSoundsOnOrOff.Checked = True And Flags.GridClickSoundOn = True Then
                     Speaker1.playSound(sfxClickGrid)
                 End If
                 timFlashHint.Enabled = False
                 timRandom.Enabled = True
                 If flgDisableSuDoku = True Then
-                    DeactivateCausedByMessageBox = True
+                    Flags.DeactivateCausedByMessageBox = True
                     MsgBox("Your trial of SuDoku is over. Please register to continue playing!", MsgBoxStyle.Information, "Trial Over")
-                    DeactivateCausedByMessageBox = False
+                    Flags.DeactivateCausedByMessageBox = False
                     Exit Sub
                 End If
-                If GameFinishedSuDokuComplete = True Then
-                    DeactivateCausedByMessageBox = True
+                If Flags.GameFinishedSuDokuComplete = True Then
+                    Flags.DeactivateCausedByMessageBox = True
                     MsgBox("This SuDoku is over. Please either create a new one or else enter your own.", MsgBoxStyle.Exclamation, "SuDoku")
-                    DeactivateCausedByMessageBox = False
+                    Flags.DeactivateCausedByMessageBox = False
                     Exit Sub
                 End If
-                If GridNeedsARefresh = True Then
-                    GridNeedsARefresh = False
+                If Flags.GridNeedsARefresh = True Then
+                    Flags.GridNeedsARefresh = False
                     RefreshGridDisplay()
                 End If
                 ' Movement stops at row 1 and row 9 instead of wrapping. At an edge the same cell
@@ -200,25 +200,25 @@ Partial Public Class frmSuDoku
                 PositionSelector()
 
             Case Keys.Down 'Move Down
-                If mnuSoundsOnOrOff.Checked = True And GridClickSoundOn = True Then
+                If mnuSoundsOnOrOff.Checked = True And Flags.GridClickSoundOn = True Then
                     Speaker1.playSound(sfxClickGrid)
                 End If
                 timFlashHint.Enabled = False
                 timRandom.Enabled = True
                 If flgDisableSuDoku = True Then
-                    DeactivateCausedByMessageBox = True
+                    Flags.DeactivateCausedByMessageBox = True
                     MsgBox("Your trial of SuDoku is over. Please register to continue playing!", MsgBoxStyle.Information, "Trial Over")
-                    DeactivateCausedByMessageBox = False
+                    Flags.DeactivateCausedByMessageBox = False
                     Exit Sub
                 End If
-                If GameFinishedSuDokuComplete = True Then
-                    DeactivateCausedByMessageBox = True
+                If Flags.GameFinishedSuDokuComplete = True Then
+                    Flags.DeactivateCausedByMessageBox = True
                     MsgBox("This SuDoku is over. Please either create a new one or else enter your own.", MsgBoxStyle.Exclamation, "SuDoku")
-                    DeactivateCausedByMessageBox = False
+                    Flags.DeactivateCausedByMessageBox = False
                     Exit Sub
                 End If
-                If GridNeedsARefresh = True Then
-                    GridNeedsARefresh = False
+                If Flags.GridNeedsARefresh = True Then
+                    Flags.GridNeedsARefresh = False
                     RefreshGridDisplay()
                 End If
                 If Selector.Y < 9 Then
@@ -228,25 +228,25 @@ Partial Public Class frmSuDoku
                 PositionSelector()
 
             Case Keys.Left 'Move Left
-                If mnuSoundsOnOrOff.Checked = True And GridClickSoundOn = True Then
+                If mnuSoundsOnOrOff.Checked = True And Flags.GridClickSoundOn = True Then
                     Speaker1.playSound(sfxClickGrid)
                 End If
                 timFlashHint.Enabled = False
                 timRandom.Enabled = True
                 If flgDisableSuDoku = True Then
-                    DeactivateCausedByMessageBox = True
+                    Flags.DeactivateCausedByMessageBox = True
                     MsgBox("Your trial of SuDoku is over. Please register to continue playing!", MsgBoxStyle.Information, "Trial Over")
-                    DeactivateCausedByMessageBox = False
+                    Flags.DeactivateCausedByMessageBox = False
                     Exit Sub
                 End If
-                If GameFinishedSuDokuComplete = True Then
-                    DeactivateCausedByMessageBox = True
+                If Flags.GameFinishedSuDokuComplete = True Then
+                    Flags.DeactivateCausedByMessageBox = True
                     MsgBox("This SuDoku is over. Please either create a new one or else enter your own.", MsgBoxStyle.Exclamation, "SuDoku")
-                    DeactivateCausedByMessageBox = False
+                    Flags.DeactivateCausedByMessageBox = False
                     Exit Sub
                 End If
-                If GridNeedsARefresh = True Then
-                    GridNeedsARefresh = False
+                If Flags.GridNeedsARefresh = True Then
+                    Flags.GridNeedsARefresh = False
                     RefreshGridDisplay()
                 End If
                 If Selector.X > 1 Then
@@ -256,25 +256,25 @@ Partial Public Class frmSuDoku
                 PositionSelector()
 
             Case Keys.Right 'Move Right
-                If mnuSoundsOnOrOff.Checked = True And GridClickSoundOn = True Then
+                If mnuSoundsOnOrOff.Checked = True And Flags.GridClickSoundOn = True Then
                     Speaker1.playSound(sfxClickGrid)
                 End If
                 timFlashHint.Enabled = False
                 timRandom.Enabled = True
                 If flgDisableSuDoku = True Then
-                    DeactivateCausedByMessageBox = True
+                    Flags.DeactivateCausedByMessageBox = True
                     MsgBox("Your trial of SuDoku is over. Please register to continue playing!", MsgBoxStyle.Information, "Trial Over")
-                    DeactivateCausedByMessageBox = False
+                    Flags.DeactivateCausedByMessageBox = False
                     Exit Sub
                 End If
-                If GameFinishedSuDokuComplete = True Then
-                    DeactivateCausedByMessageBox = True
+                If Flags.GameFinishedSuDokuComplete = True Then
+                    Flags.DeactivateCausedByMessageBox = True
                     MsgBox("This SuDoku is over. Please either create a new one or else enter your own.", MsgBoxStyle.Exclamation, "SuDoku")
-                    DeactivateCausedByMessageBox = False
+                    Flags.DeactivateCausedByMessageBox = False
                     Exit Sub
                 End If
-                If GridNeedsARefresh = True Then
-                    GridNeedsARefresh = False
+                If Flags.GridNeedsARefresh = True Then
+                    Flags.GridNeedsARefresh = False
                     RefreshGridDisplay()
                 End If
                 If Selector.X < 9 Then
@@ -374,15 +374,15 @@ Partial Public Class frmSuDoku
 
     Private Sub mnuNumbersAreGray_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNumbersAreGray.Click
         If flgDisableSuDoku = True Then
-            DeactivateCausedByMessageBox = True
+            Flags.DeactivateCausedByMessageBox = True
             MsgBox("Your trial of SuDoku is over. Please register to continue playing!", MsgBoxStyle.Information, "Trial Over")
-            DeactivateCausedByMessageBox = False
+            Flags.DeactivateCausedByMessageBox = False
             Exit Sub
         End If
-        If GameFinishedSuDokuComplete = True Then
-            DeactivateCausedByMessageBox = True
+        If Flags.GameFinishedSuDokuComplete = True Then
+            Flags.DeactivateCausedByMessageBox = True
             MsgBox("This SuDoku is over. Please either create a new one or else enter your own.", MsgBoxStyle.Exclamation, "SuDoku")
-            DeactivateCausedByMessageBox = False
+            Flags.DeactivateCausedByMessageBox = False
             Exit Sub
         End If
         ' Choosing the color that is already checked does nothing: no sound and no write to the
@@ -390,7 +390,7 @@ Partial Public Class frmSuDoku
         If mnuNumbersAreGray.Checked = True Then
             Exit Sub
         End If
-        If SoundsOn = True Then
+        If Flags.SoundsOn = True Then
             Speaker1.playSound(sfxMenuPop)
         End If
         intPenColorSelected = 1
@@ -402,21 +402,21 @@ Partial Public Class frmSuDoku
 
     Private Sub mnuNumbersAreRed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNumbersAreRed.Click
         If flgDisableSuDoku = True Then
-            DeactivateCausedByMessageBox = True
+            Flags.DeactivateCausedByMessageBox = True
             MsgBox("Your trial of SuDoku is over. Please register to continue playing!", MsgBoxStyle.Information, "Trial Over")
-            DeactivateCausedByMessageBox = False
+            Flags.DeactivateCausedByMessageBox = False
             Exit Sub
         End If
-        If GameFinishedSuDokuComplete = True Then
-            DeactivateCausedByMessageBox = True
+        If Flags.GameFinishedSuDokuComplete = True Then
+            Flags.DeactivateCausedByMessageBox = True
             MsgBox("This SuDoku is over. Please either create a new one or else enter your own.", MsgBoxStyle.Exclamation, "SuDoku")
-            DeactivateCausedByMessageBox = False
+            Flags.DeactivateCausedByMessageBox = False
             Exit Sub
         End If
         If mnuNumbersAreRed.Checked = True Then
             Exit Sub
         End If
-        If SoundsOn = True Then
+        If Flags.SoundsOn = True Then
             Speaker1.playSound(sfxMenuPop)
         End If
         intPenColorSelected = 2
@@ -426,21 +426,21 @@ Partial Public Class frmSuDoku
 
     Private Sub mnuNumbersAreOrange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNumbersAreOrange.Click
         If flgDisableSuDoku = True Then
-            DeactivateCausedByMessageBox = True
+            Flags.DeactivateCausedByMessageBox = True
             MsgBox("Your trial of SuDoku is over. Please register to continue playing!", MsgBoxStyle.Information, "Trial Over")
-            DeactivateCausedByMessageBox = False
+            Flags.DeactivateCausedByMessageBox = False
             Exit Sub
         End If
-        If GameFinishedSuDokuComplete = True Then
-            DeactivateCausedByMessageBox = True
+        If Flags.GameFinishedSuDokuComplete = True Then
+            Flags.DeactivateCausedByMessageBox = True
             MsgBox("This SuDoku is over. Please either create a new one or else enter your own.", MsgBoxStyle.Exclamation, "SuDoku")
-            DeactivateCausedByMessageBox = False
+            Flags.DeactivateCausedByMessageBox = False
             Exit Sub
         End If
         If mnuNumbersAreOrange.Checked = True Then
             Exit Sub
         End If
-        If SoundsOn = True Then
+        If Flags.SoundsOn = True Then
             Speaker1.playSound(sfxMenuPop)
         End If
         intPenColorSelected = 3
@@ -450,21 +450,21 @@ Partial Public Class frmSuDoku
 
     Private Sub mnuNumbersAreYellow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNumbersAreYellow.Click
         If flgDisableSuDoku = True Then
-            DeactivateCausedByMessageBox = True
+            Flags.DeactivateCausedByMessageBox = True
             MsgBox("Your trial of SuDoku is over. Please register to continue playing!", MsgBoxStyle.Information, "Trial Over")
-            DeactivateCausedByMessageBox = False
+            Flags.DeactivateCausedByMessageBox = False
             Exit Sub
         End If
-        If GameFinishedSuDokuComplete = True Then
-            DeactivateCausedByMessageBox = True
+        If Flags.GameFinishedSuDokuComplete = True Then
+            Flags.DeactivateCausedByMessageBox = True
             MsgBox("This SuDoku is over. Please either create a new one or else enter your own.", MsgBoxStyle.Exclamation, "SuDoku")
-            DeactivateCausedByMessageBox = False
+            Flags.DeactivateCausedByMessageBox = False
             Exit Sub
         End If
         If mnuNumbersAreYellow.Checked = True Then
             Exit Sub
         End If
-        If SoundsOn = True Then
+        If Flags.SoundsOn = True Then
             Speaker1.playSound(sfxMenuPop)
         End If
         intPenColorSelected = 4
@@ -474,21 +474,21 @@ Partial Public Class frmSuDoku
 
     Private Sub mnuNumbersAreGreen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNumbersAreGreen.Click
         If flgDisableSuDoku = True Then
-            DeactivateCausedByMessageBox = True
+            Flags.DeactivateCausedByMessageBox = True
             MsgBox("Your trial of SuDoku is over. Please register to continue playing!", MsgBoxStyle.Information, "Trial Over")
-            DeactivateCausedByMessageBox = False
+            Flags.DeactivateCausedByMessageBox = False
             Exit Sub
         End If
-        If GameFinishedSuDokuComplete = True Then
-            DeactivateCausedByMessageBox = True
+        If Flags.GameFinishedSuDokuComplete = True Then
+            Flags.DeactivateCausedByMessageBox = True
             MsgBox("This SuDoku is over. Please either create a new one or else enter your own.", MsgBoxStyle.Exclamation, "SuDoku")
-            DeactivateCausedByMessageBox = False
+            Flags.DeactivateCausedByMessageBox = False
             Exit Sub
         End If
         If mnuNumbersAreGreen.Checked = True Then
             Exit Sub
         End If
-        If SoundsOn = True Then
+        If Flags.SoundsOn = True Then
             Speaker1.playSound(sfxMenuPop)
         End If
         intPenColorSelected = 5
@@ -498,21 +498,21 @@ Partial Public Class frmSuDoku
 
     Private Sub mnuNumbersAreBlue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNumbersAreBlue.Click
         If flgDisableSuDoku = True Then
-            DeactivateCausedByMessageBox = True
+            Flags.DeactivateCausedByMessageBox = True
             MsgBox("Your trial of SuDoku is over. Please register to continue playing!", MsgBoxStyle.Information, "Trial Over")
-            DeactivateCausedByMessageBox = False
+            Flags.DeactivateCausedByMessageBox = False
             Exit Sub
         End If
-        If GameFinishedSuDokuComplete = True Then
-            DeactivateCausedByMessageBox = True
+        If Flags.GameFinishedSuDokuComplete = True Then
+            Flags.DeactivateCausedByMessageBox = True
             MsgBox("This SuDoku is over. Please either create a new one or else enter your own.", MsgBoxStyle.Exclamation, "SuDoku")
-            DeactivateCausedByMessageBox = False
+            Flags.DeactivateCausedByMessageBox = False
             Exit Sub
         End If
         If mnuNumbersAreBlue.Checked = True Then
             Exit Sub
         End If
-        If SoundsOn = True Then
+        If Flags.SoundsOn = True Then
             Speaker1.playSound(sfxMenuPop)
         End If
         intPenColorSelected = 6
@@ -560,13 +560,13 @@ Partial Public Class frmSuDoku
             ReadPseudoDatabase() : PseudoDB.f001_Ber = Get_ID() : WritePseudoDatabase()
             mnuTools.Enabled = True
             mnuRegister.Text = "Registered"
-            DeactivateCausedByMessageBox = True
+            Flags.DeactivateCausedByMessageBox = True
             MsgBox("Thank you for registering Norlarix SuDoKu.", MsgBoxStyle.Information, "Registration")
-            DeactivateCausedByMessageBox = False
+            Flags.DeactivateCausedByMessageBox = False
         Else
-            DeactivateCausedByMessageBox = True
+            Flags.DeactivateCausedByMessageBox = True
             MsgBox("This is not a valid registration code. Registration of Norlarix SuDoku failed.", MsgBoxStyle.Exclamation, "Registration")
-            DeactivateCausedByMessageBox = False
+            Flags.DeactivateCausedByMessageBox = False
         End If
         ' The panel is hidden and the menu item restored whether registration succeeded or failed.
         txtRegistrationCode.Visible = False
@@ -586,7 +586,7 @@ Partial Public Class frmSuDoku
         'PARALLEL TIMER
         If flgFlipFlop2 = False Then
 
-            If EditCandidateMode = False Then
+            If Flags.EditCandidateMode = False Then
                 picSelectorL.Image = SelV1
                 picSelectorR.Image = SelV1
                 picSelectorT.Image = SelH1
@@ -599,7 +599,7 @@ Partial Public Class frmSuDoku
             End If
             flgFlipFlop2 = True
         Else
-            If EditCandidateMode = False Then
+            If Flags.EditCandidateMode = False Then
                 picSelectorL.Image = SelV2
                 picSelectorR.Image = SelV2
                 picSelectorT.Image = SelH2

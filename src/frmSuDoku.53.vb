@@ -216,9 +216,9 @@ Partial Public Class frmSuDoku
 
             Speaker1.open(uint_loops, uint_freq, False, uint_numberOfChannels, uint_defaultVolume)
 
-            ' CodeBase gives the path of the executing assembly, and its directory is where the
+            ' Location gives the path of the executing assembly, and its directory is where the
             ' .wav files are expected.
-            strProgramDirectory = System.IO.Path.GetDirectoryName([Assembly].GetExecutingAssembly().GetName().CodeBase.ToString)
+            strProgramDirectory = System.IO.Path.GetDirectoryName([Assembly].GetExecutingAssembly().Location)
 
             ' A failing load jumps straight to the Catch, so every sound after it in this list
             ' stays unloaded and the user sees a single message.

@@ -25,7 +25,7 @@ Partial Public Class frmSuDoku
 
 		lngY = Year(CDate(strDate))
 		lngM = Month(CDate(strDate))
-		lngD = Day(CDate(strDate))
+		lngD = DateAndTime.Day(CDate(strDate))
 		lngH = Hour(CDate(strDate))
 		lngN = Minute(CDate(strDate))
 		lngS = Second(CDate(strDate))
