@@ -497,7 +497,7 @@ Partial Public Class frmSuDoku
             Case 233
                 sb = "sAX8d9<4E5JJd8nECW6Nn-5SAu)L97aB8>jHKPFU(5E9OV4"
             Case 234
-                sb = "7X6Amc4Fm,OLS9F6EK9<iXXXXXX<LcD*E3P7bv7BO9BOtbN(S6H"
+                sb = "7X6Amc4Fm,OLS9F6EK9<iX<LcD*E3P7bv7BO9BOtbN(S6H"
             Case 235
                 sb = "XrA<5Lf[Bt8D6X4Mf7O5B8FX5MbJrG97c5F,OB8L6d997OS6g"
             Case 236

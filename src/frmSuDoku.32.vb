@@ -712,7 +712,7 @@ Partial Public Class frmSuDoku
             'Test Failed 12 Length of level indicator line 6 is incorrect
         End If
 
-        If CType(strLoadedEncryptedMPFFileData(6), Integer) > 5 Then
+        If IsNumeric(strLoadedEncryptedMPFFileData(6)) AndAlso CType(strLoadedEncryptedMPFFileData(6), Integer) > 5 Then
             blnFlawFreeData = False
             intErrorCodeDuringVerification = 13
             'Test Failed 13 Level indicator line 6 is incorrect
@@ -736,7 +736,7 @@ Partial Public Class frmSuDoku
             'Test Failed 16 original / variation indicator line 7 is Not Numeric
         End If
 
-        If CType(strLoadedEncryptedMPFFileData(7), Integer) > 1 Then
+        If IsNumeric(strLoadedEncryptedMPFFileData(7)) AndAlso CType(strLoadedEncryptedMPFFileData(7), Integer) > 1 Then
             blnFlawFreeData = False
             intErrorCodeDuringVerification = 17
             'Test Failed 17 original / variation indicator line 7 is incorrect
@@ -755,7 +755,7 @@ Partial Public Class frmSuDoku
         End If
 
 
-        If CType(strLoadedEncryptedMPFFileData(8), Integer) > 1 Then
+        If IsNumeric(strLoadedEncryptedMPFFileData(8)) AndAlso CType(strLoadedEncryptedMPFFileData(8), Integer) > 1 Then
             blnFlawFreeData = False
             intErrorCodeDuringVerification = 20
             'Test Failed 20 completion indicator line 8 is incorrect
@@ -836,10 +836,10 @@ Partial Public Class frmSuDoku
         ' game. Any value other than 1 means False.
         If CType(strLoadedEncryptedMPFFileData(7), Integer) = 1 Then
             flgORIGINAL = True
-            PseudoDB.f014_opt3 = CType(1, String)
+            PseudoDB.f025_opt14 = CType(1, String)
         Else
             flgORIGINAL = False
-            PseudoDB.f014_opt3 = CType(0, String)
+            PseudoDB.f025_opt14 = CType(0, String)
         End If
 
         If CType(strLoadedEncryptedMPFFileData(8), Integer) = 1 Then

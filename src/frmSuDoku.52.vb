@@ -529,12 +529,15 @@ Partial Public Class frmSuDoku
     Private Sub frmSuDoku_Activated(ByVal sender As System.Object, _
                                     ByVal e As System.EventArgs) _
     Handles MyBase.Activated
+        Flags.FormActivated = True
     End Sub
 
     Private Sub frmSuDoku_Deactivate(ByVal sender As System.Object, _
                                      ByVal e As System.EventArgs) _
     Handles MyBase.Deactivate
-
+        ' A message box of the program's own takes the focus too; only leaving the program stops
+        ' the clock.
+        If Flags.DeactivateCausedByMessageBox = False Then Flags.FormActivated = False
     End Sub
 #End Region
 

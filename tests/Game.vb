@@ -74,7 +74,7 @@ Public Class Game
         Do
             Application.DoEvents()
             Threading.Thread.Sleep(10)
-        Loop Until DateTime.Now > until OrElse (Not CBool(Field("flgCurrentlyBusySoIgnoreUserRequest")) AndAlso Not CType(Field("timHighlight"), Timer).Enabled)
+        Loop Until DateTime.Now > until OrElse (Not CBool(Field("flgCurrentlyBusySoIgnoreUserRequest")) AndAlso Not CType(Field("timHighlight"), Timer).Enabled AndAlso Not CType(Field("timSolvedIt"), Timer).Enabled)
         Application.DoEvents()
     End Sub
 
@@ -137,6 +137,42 @@ Public Class Game
             Key(If(y > CInt(sel.Y), Keys.Down, Keys.Up))
         Next
     End Sub
+
+    Public Sub SetFlag(ByVal name As String, ByVal value As Object)
+        Dim boxed As Object = Field("Flags")
+        GetType(frmSuDoku.ProgramFlags).GetField(name).SetValue(boxed, value)
+        GetType(frmSuDoku).GetField("Flags", Hidden).SetValue(Form, boxed)
+    End Sub
+
+    ''' <summary>Fills every empty cell but the one at x, y with the solution, as if the player had.</summary>
+    Public Sub FillAllBut(ByVal x As Integer, ByVal y As Integer)
+        Dim solution As Byte(,) = CType(Field("OriginalSuDoku"), Byte(,))
+        For a As Integer = 1 To 9
+            For b As Integer = 1 To 9
+                If (a <> x OrElse b <> y) AndAlso Cells()(a, b) = 0 Then Cells()(a, b) = solution(a, b)
+            Next
+        Next
+    End Sub
+
+    ''' <summary>The first empty cell, column by column.</summary>
+    Public Function EmptyCell() As Drawing.Point
+        For a As Integer = 1 To 9
+            For b As Integer = 1 To 9
+                If Cells()(a, b) = 0 Then Return New Drawing.Point(a, b)
+            Next
+        Next
+        Return Drawing.Point.Empty
+    End Function
+
+    ''' <summary>The first given, column by column.</summary>
+    Public Function GivenCell() As Drawing.Point
+        For a As Integer = 1 To 9
+            For b As Integer = 1 To 9
+                If Fixed()(a, b) = 1 Then Return New Drawing.Point(a, b)
+            Next
+        Next
+        Return Drawing.Point.Empty
+    End Function
 
     Public Function Cells() As Integer(,)
         Return CType(Field("GridCells"), Integer(,))
