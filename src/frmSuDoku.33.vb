@@ -153,6 +153,7 @@ Partial Public Class frmSuDoku
             FileLine(counter) = Line
             counter = counter + 1
         Loop
+        objReader.Close()
         ' Only the first nine lines are used. Concat treats missing lines as empty, so either nine
         ' 9-character lines or one 81-character line gives 81 characters.
         Dim MySuDokuString() As String = {FileLine(1), FileLine(2), FileLine(3), FileLine(4), FileLine(5), FileLine(6), FileLine(7), FileLine(8), FileLine(9)}
