@@ -237,6 +237,7 @@ mExit:
         ReadPseudoDatabase()
         PseudoDB.f030_optFGStyle = strForeGroundStyle
         WritePseudoDatabase()
+        Flags.ForegroundFileName = strForeGroundStyle
         RefreshGridDisplay()
         TurnAllForegroundStyleMenuChecksOFF()
         ForegroundPicturesMenus(iNum).Checked = True
