@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Reflection
+Imports System.Linq
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -104,7 +105,7 @@ Public Class Game
     End Function
 
     Public Function [Call](ByVal name As String, ByVal ParamArray args() As Object) As Object
-        Return GetType(frmSuDoku).GetMethod(name, Hidden).Invoke(Form, args)
+        Return GetType(frmSuDoku).GetMethods(Hidden).First(Function(m) m.Name = name AndAlso m.GetParameters().Length = args.Length).Invoke(Form, args)
     End Function
 
     Public Function Menu(ByVal name As String) As MenuItem
@@ -139,7 +140,8 @@ Public Class Game
     End Sub
 
     Public Sub SetFlag(ByVal name As String, ByVal value As Object)
-        Dim boxed As Object = Field("Flags")
+        ' Held as ValueType, so that Visual Basic does not copy the boxed structure on each pass.
+        Dim boxed As ValueType = CType(Field("Flags"), ValueType)
         GetType(frmSuDoku.ProgramFlags).GetField(name).SetValue(boxed, value)
         GetType(frmSuDoku).GetField("Flags", Hidden).SetValue(Form, boxed)
     End Sub
