@@ -182,7 +182,7 @@ Public Class GameTests
             g.Click("mnuVARIOUS")
             Assert.Equal("The grid is empty. Click the grid to enter numbers.", g.Messages(3))
             Assert.Equal("OK", g.Menu("mnuVARIOUS").Text)
-            g.MoveTo(1, 1) : g.Type("3"c) : g.MoveTo(2, 1) : g.Type("3"c)
+            g.Cells()(1, 1) = 3 : g.Cells()(2, 1) = 3
             g.Answers.Enqueue("OK") : g.Answers.Enqueue("No")
             g.Click("mnuVARIOUS")
             Assert.StartsWith("Please check the numbers you have entered.", g.Messages(5))
