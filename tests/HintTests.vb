@@ -49,6 +49,8 @@ Public Class HintTests
             {"ctmPossibleCellsForValue3", 10}, {"ctmImPossibleCellsForValue3", 10}, {"ctmWhatGoesInThisCell", 10},
             {"ctmCalculateAllCandidatesHint", 25}, {"ctmSuggestATechnique", 35}, {"ctmAutoCandidatesOnOrOff", 75}}
         Using g As New Game()
+            ' The play clock takes a point a second off the score; it is stopped so that only the wizards count.
+            g.SetFlag("TimerIsStopped", True)
             Dim p As Drawing.Point = g.EmptyCell()
             g.MoveTo(p.X, p.Y)
             For Each wizard As KeyValuePair(Of String, Integer) In wizards
