@@ -714,7 +714,7 @@ Partial Public Class frmSuDoku
                                                 End If
 
                                                 'Second Condition
-                                                If CandCoord1_X = CandCoord5_X AndAlso CandCoord2_X = CandCoord6_X AndAlso _
+                                                If CandCoord1_X = CandCoord5_X AndAlso CandCoord2_X = CandCoord4_X AndAlso _
                                                 CandCoord3_X = CandCoord6_X AndAlso CandCoord3_X > CandCoord1_X AndAlso _
                                                 CandCoord2_X > CandCoord6_X AndAlso CandCoord2_X > CandCoord6_X Then
                                                     flgSwordfishFound = True
@@ -991,7 +991,7 @@ Partial Public Class frmSuDoku
                                                 End If
 
                                                 'Second Condition
-                                                If CandCoord1_Y = CandCoord5_Y AndAlso CandCoord2_Y = CandCoord6_Y AndAlso _
+                                                If CandCoord1_Y = CandCoord5_Y AndAlso CandCoord2_Y = CandCoord4_Y AndAlso _
                                                 CandCoord3_Y = CandCoord6_Y AndAlso CandCoord3_Y > CandCoord1_Y AndAlso _
                                                 CandCoord2_Y > CandCoord6_Y AndAlso CandCoord2_Y > CandCoord6_Y Then
                                                     flgSwordfishFound = True

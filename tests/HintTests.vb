@@ -17,28 +17,92 @@ Public Class HintTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub EachHintFindsWhatIsOnTheGridOrSaysThereIsNone()
-        Dim hints As String() = {"ctmSuggestACell", "ctmSuggestAValue", "ctmHighlightSinglesCells", "ctmHighlightTwins", "ctmHighlightTriplets", "ctmHighlightQuadruplets", "ctmHighlightHiddenSingleCells", "ctmHighlightHiddenTwins", "ctmHighlightHiddenTriplets", "ctmHighlightHiddenQuadruplets", "ctmHighlightXWing", "ctmHighlightSwordFish", "ctmHighlightJellyfish"}
-        Using g As New Game()
-            Dim found As New List(Of String)
-            For Each hint As String In hints
-                g.Menu(hint).PerformClick()
-                Dim flashing As Boolean = CType(g.Field("timFlashHint"), Timer).Enabled OrElse CType(g.Field("timHighlight"), Timer).Enabled
-                g.Idle()
-                If flashing Then
-                    found.Add(hint)
-                Else
-                    Assert.Matches("^No .* (was|were) found\.$", g.Messages.Last())
+    ''' <summary>Puts a puzzle on the grid the way a player does: as a text file, imported.</summary>
+    Private Shared Sub Import(ByVal g As Game, ByVal puzzle As String)
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "sudoku-hint.txt")
+        IO.File.WriteAllLines(file, Enumerable.Range(0, 9).Select(Function(r) puzzle.Substring(r * 9, 9)))
+        g.FilePath = file
+        g.Click("mnuImportSuDokuTextFile")
+        Assert.Equal("Ready to play ?", g.Messages.Last())
+    End Sub
+
+    ''' <summary>Chooses a hint and gives the cells of each result it flashes ("xy", column and row).</summary>
+    Private Shared Function Hint(ByVal g As Game, ByVal name As String) As List(Of HashSet(Of String))
+        Dim results As New List(Of HashSet(Of String))
+        g.Menu(name).PerformClick()
+        Dim flashes As Array = CType(g.Field("FlashHint"), Array)
+        For k As Integer = 1 To CInt(g.Field("iFlashNoOfResults"))
+            Dim result As Object = flashes.GetValue(k)
+            Dim cells As New HashSet(Of String)
+            For n As Integer = 1 To 8
+                If CBool(result.GetType().GetField("Coord" & n & "_On").GetValue(result)) Then
+                    cells.Add(CStr(result.GetType().GetField("Coord" & n & "_X").GetValue(result)) & CStr(result.GetType().GetField("Coord" & n & "_Y").GetValue(result)))
                 End If
-                g.Key(Keys.Enter) : g.Key(Keys.Enter)
-                Assert.True(CBool(g.Flag("UsedAHintInThisGame")), hint)
             Next
-            Assert.Contains("ctmSuggestACell", found)
-            Assert.Contains("ctmSuggestAValue", found)
-            Assert.Contains("ctmHighlightSinglesCells", found)
-            Assert.Contains("ctmHighlightHiddenSingleCells", found)
-            Assert.Equal(0.0, CDbl(g.Field("dblGAMEScore")))
+            results.Add(cells)
+        Next
+        g.Idle()
+        g.Key(Keys.Enter) : g.Key(Keys.Enter)
+        Assert.True(CBool(g.Flag("UsedAHintInThisGame")), name)
+        Return results
+    End Function
+
+    ''' <summary>True when one of the expected groups of cells (space-separated) is among the results.</summary>
+    Private Shared Function Finds(ByVal results As List(Of HashSet(Of String)), ByVal expected As String) As Boolean
+        Return expected.Split(" "c).Any(Function(group) results.Any(Function(r) r.IsSupersetOf(group.Split(","c))))
+    End Function
+
+    <Fact>
+    Public Sub SuggestACellAndSuggestAValuePointAtAnEmptyCellAndItsValue()
+        Using g As New Game()
+            For Each name As String In {"ctmSuggestACell", "ctmSuggestAValue"}
+                g.Menu(name).PerformClick()
+                Dim info As Object = g.Field("HighlightInfo")
+                Dim x As Integer = CInt(info.GetType().GetField("X").GetValue(info))
+                Dim y As Integer = CInt(info.GetType().GetField("Y").GetValue(info))
+                Assert.Equal(0, g.Cells()(x, y))
+                Assert.Equal(CType(g.Field("OriginalSuDoku"), Byte(,))(x, y).ToString(), info.GetType().GetField("Cell").GetValue(info))
+                Assert.Equal(If(name = "ctmSuggestACell", "CELL", "NUMBER"), info.GetType().GetField("Type").GetValue(info))
+                g.Idle()
+                Assert.True(CBool(g.Flag("UsedAHintInThisGame")), name)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SingleAndSubsetHintsFindTheOnesOnTheGrid()
+        Dim expected As New Dictionary(Of String, String) From {
+            {"ctmHighlightSinglesCells", "11 22 62 82 73 93 86 48 78 19"},
+            {"ctmHighlightHiddenSingleCells", "11 21 61 71 52 62 82 93 14 64 15 25 95 17 47 38 58 49 89"},
+            {"ctmHighlightTwins", "61,91 46,96 51,52"},
+            {"ctmHighlightTriplets", "24,34,54 51,52,54 24,34,35"},
+            {"ctmHighlightQuadruplets", "14,24,34,54 24,34,54,64 35,45,75,95 17,37,47,67 51,52,54,58 14,24,34,35 24,34,15,35 24,34,25,35 54,64,45,46"},
+            {"ctmHighlightHiddenTwins", "23,33 26,36 45,46 64,67"},
+            {"ctmHighlightHiddenTriplets", "14,26,36"},
+            {"ctmHighlightHiddenQuadruplets", "26,36,46,96"}}
+        Using g As New Game()
+            Import(g, "--26---3-1-83--4-69--842-5----2--173----37-8-4---182---8--2-59775---3-12-21-953-8")
+            For Each technique As KeyValuePair(Of String, String) In expected
+                Assert.True(Finds(Hint(g, technique.Key), technique.Value), technique.Key)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FishHintsFindTheFishOnTheGridOrSayThereIsNone()
+        Using g As New Game()
+            Import(g, "-4--9------7-6-8-18----762935--1-9-8-7--8241-48---9------97-1---6-8---52-1-625394")
+            Assert.True(Finds(Hint(g, "ctmHighlightXWing"), "15,35,18,38"))
+            Assert.Empty(Hint(g, "ctmHighlightSwordFish"))
+            Assert.Equal("No Swordfish were found.", g.Messages.Last())
+            Assert.Empty(Hint(g, "ctmHighlightJellyfish"))
+            Assert.Equal("No Jellyfish were found.", g.Messages.Last())
+            Import(g, "4986----5651-7-9-437245--1--845-6--7-67--284-92-7--156-15--476--392---818--91-53-")
+            Assert.True(Finds(Hint(g, "ctmHighlightSwordFish"), "42,62,56,66,47,57"))
+            Assert.Empty(Hint(g, "ctmHighlightXWing"))
+            Assert.Equal("No X-Wings were found.", g.Messages.Last())
+            Import(g, "247---6--18--7--4--63--8719--198-5---3-4-21-84581379266--8--29---2-634-13-452-867")
+            Assert.True(Finds(Hint(g, "ctmHighlightJellyfish"), "32,62,15,35,18,28,29,69"))
         End Using
     End Sub
 
