@@ -12,7 +12,7 @@ Public Class HintTests
             g.Click("ctmHighlightWrongValues")
             Assert.Equal(2, g.Messages.Count)
             Assert.True(CBool(g.Flag("UsedAHintInThisGame")))
-            Assert.Equal("1", Game.Settings()(36))
+            Assert.Equal("1", Game.Settings()(37))
             Assert.Equal(0.0, CDbl(g.Field("dblGAMEScore")))
         End Using
     End Sub
@@ -127,6 +127,60 @@ Public Class HintTests
             Next
             Assert.False(CBool(g.Flag("UsedAHintInThisGame")))
             Assert.True(CBool(g.Flag("AutocompleteCandidates")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WizardsReportWhatTheyFindOnTheGrid()
+        Using g As New Game()
+            g.Click("ctmHighlightDuplicates")
+            Assert.Equal("No Row, Column or 3x3 Grid Duplicates found.", g.Messages.Last())
+            g.Click("ctmHighlightDuplicateCells")
+            Assert.Equal("No duplicate cells were found.", g.Messages.Last())
+            g.Click("ctmSuggestATechnique")
+            Assert.Equal("That is easy. There is at least one Naked Single!", g.Messages.Last())
+            g.Click("ctmWhatGoesInThisCell")
+            Assert.Equal("OK", g.Menu("mnuVARIOUS").Text)
+            g.Click("mnuVARIOUS")
+            Assert.Equal("Exit", g.Menu("mnuVARIOUS").Text)
+
+            Dim given As Drawing.Point = g.GivenCell()
+            Dim empty As Drawing.Point = Enumerable.Range(1, 9).Where(Function(x) g.Cells()(x, given.Y) = 0).Select(Function(x) New Drawing.Point(x, given.Y)).First()
+            g.MoveTo(empty.X, empty.Y)
+            g.Type(CChar(CStr(g.Cells()(given.X, given.Y))))
+            Dim shown As Integer = g.Messages.Count
+            g.Click("ctmHighlightDuplicates")
+            g.Click("ctmHighlightDuplicateCells")
+            Assert.Equal(shown, g.Messages.Count)
+            g.Type("0"c)
+
+            Dim last As Drawing.Point = g.EmptyCell()
+            g.FillAllBut(last.X, last.Y)
+            Dim missing As Integer = CType(g.Field("OriginalSuDoku"), Byte(,))(last.X, last.Y)
+            For v As Integer = 1 To 9
+                shown = g.Messages.Count
+                g.Click("ctmPossibleCellsForValue" & v)
+                Assert.Equal(If(v = missing, shown, shown + 1), g.Messages.Count)
+                g.Click("ctmImPossibleCellsForValue" & v)
+                Assert.Equal(shown + 1, g.Messages.Count)
+            Next
+            Assert.Equal(If(missing = 9, "No cells were found as impossibilities for the value selected.", "No cells were found as possibilities for the value selected."), g.Messages.Last())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AutoCandidatesKeepTheCandidatesUpToDateAsNumbersGoIn()
+        Using g As New Game()
+            g.Click("ctmAutoCandidatesOnOrOff")
+            Assert.Equal("1", Game.Settings()(129))
+            AssertCandidatesAreCalculated(g)
+            Dim p As Drawing.Point = g.EmptyCell()
+            g.MoveTo(p.X, p.Y)
+            g.Type(CChar(CStr(CType(g.Field("OriginalSuDoku"), Byte(,))(p.X, p.Y))))
+            AssertCandidatesAreCalculated(g)
+            g.Click("ctmAutoCandidatesOnOrOff")
+            Assert.False(CBool(g.Flag("AutocompleteCandidates")))
+            Assert.Equal("0", Game.Settings()(129))
         End Using
     End Sub
 
