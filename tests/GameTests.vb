@@ -200,21 +200,33 @@ Public Class GameTests
     End Sub
 
     <Fact>
-    Public Sub GameInformationShowsTheFiguresAndResetAsksFirst()
+    Public Sub GameInformationShowsTheStoredFiguresAndResetAsksFirst()
+        Dim lines As String()
         Using g As New Game()
+            lines = Game.Settings()
+        End Using
+        lines(19) = "12345" : lines(71) = "2" : lines(93) = "3000" : lines(94) = "2500" : lines(95) = "3500"
+        Using g As New Game(lines)
             g.Click("mnuMyScore")
+            Assert.StartsWith("Score: 12345", g.Messages.Last())
+            Assert.Contains("2 Simple SuDoku(s)", g.Messages.Last())
             g.Click("mnuMyRating")
+            Assert.StartsWith("Rating: ", g.Messages.Last())
             g.Click("mnuASSimple")
-            Assert.Equal(4, g.Messages.Count)
-            Assert.Contains("0", g.Messages(1))
-            g.SetFlag("GamesCompleted0", 3.0)
-            Assert.Equal(3.0, CDbl(g.Flag("GamesCompleted0")))
+            Assert.Contains("Games Played: 2", g.Messages.Last())
+            Assert.Contains("Best Score: 3500", g.Messages.Last())
+            Assert.Contains("Worst Score: 2500", g.Messages.Last())
+            Assert.Contains("Average Score: 3000", g.Messages.Last())
             g.Answers.Enqueue("No")
             g.Click("mnuResetStatistics")
-            Assert.Equal(3.0, CDbl(g.Flag("GamesCompleted0")))
+            Assert.Equal(2.0, CDbl(g.Flag("GamesCompleted0")))
+            Assert.Equal("3500", Game.Settings()(95))
             g.Answers.Enqueue("Yes")
             g.Click("mnuResetStatistics")
             Assert.Equal(0.0, CDbl(g.Flag("GamesCompleted0")))
+            Assert.Equal("0", Game.Settings()(71))
+            g.Click("mnuASSimple")
+            Assert.Contains("None Available.", g.Messages.Last())
         End Using
     End Sub
 

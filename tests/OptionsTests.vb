@@ -175,6 +175,8 @@ Public Class HelpTests
             Assert.Equal(colours, Flatten(g.Field("GridCellsColor")))
             Assert.Equal(candidates, Flatten(g.Field("GridCellsCandidates")))
             Assert.Equal(fixed, Flatten(g.Field("GridCellsFixed")))
+            Assert.Equal(6, CInt(g.Field("intPenColorSelected")))
+            Assert.True(g.Menu("mnuNumbersAreBlue").Checked)
         End Using
     End Sub
 
