@@ -158,19 +158,18 @@ Public Class Game
 
     ''' <summary>The first empty cell, column by column.</summary>
     Public Function EmptyCell() As Drawing.Point
-        For a As Integer = 1 To 9
-            For b As Integer = 1 To 9
-                If Cells()(a, b) = 0 Then Return New Drawing.Point(a, b)
-            Next
-        Next
-        Return Drawing.Point.Empty
+        Return FirstCell(Function(x, y) Cells()(x, y) = 0)
     End Function
 
     ''' <summary>The first given, column by column.</summary>
     Public Function GivenCell() As Drawing.Point
-        For a As Integer = 1 To 9
-            For b As Integer = 1 To 9
-                If Fixed()(a, b) = 1 Then Return New Drawing.Point(a, b)
+        Return FirstCell(Function(x, y) Fixed()(x, y) = 1)
+    End Function
+
+    Private Shared Function FirstCell(ByVal wanted As Func(Of Integer, Integer, Boolean)) As Drawing.Point
+        For x As Integer = 1 To 9
+            For y As Integer = 1 To 9
+                If wanted(x, y) Then Return New Drawing.Point(x, y)
             Next
         Next
         Return Drawing.Point.Empty
