@@ -99,7 +99,7 @@ Partial Public Class frmSuDoku
 
         Call ReadPseudoDatabase()
         PseudoDB.f026_opt15 = "0"
-        Call ReadPseudoDatabase()
+        Call WritePseudoDatabase()
     End Sub
 
     Private Sub ResetColors()
@@ -209,9 +209,7 @@ Partial Public Class frmSuDoku
             Next y
         Next x
 
-        ' Every pass applies the same two swaps, because the random values do not change inside
-        ' this loop.
-        For iPass = 1 To 20
+        For iPass = 1 To 1
             If iPass = 1 Then
                 'The base puzzle must be complete
                 iBlanks = 0
@@ -772,6 +770,9 @@ Partial Public Class frmSuDoku
             ' the whole search, not just this level.
             If DateDiff(DateInterval.Second, datTimeStartOfSolve, Now()) > sngTimeAllowed Then
                 flgSolveTakingForever = True
+                BadSolution = -1
+                EntriesLeft = 81
+                ExceededProgramLimits = -1
                 Exit Sub
             End If
             ' State is saved in this level's slot before the first guess, so a contradiction can
