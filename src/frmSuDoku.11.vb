@@ -635,6 +635,9 @@ Partial Public Class frmSuDoku
     Private Sub GridObject_CLS()
         ' A new Graphics is stored in objDisplay_Grid on every call. Display_GridObject draws
         ' through it, so this must run first.
+        If objDisplay_Grid IsNot Nothing Then
+            objDisplay_Grid.Dispose()
+        End If
         objDisplay_Grid = Graphics.FromImage(objDisplayBitmap_Grid)
         '
         objDisplay_Grid.FillRectangle(WhiteBrush, 0, 0, 480, 480)
