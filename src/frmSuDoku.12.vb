@@ -146,6 +146,7 @@ Partial Public Class frmSuDoku
     ''' the new one.
     ''' </summary>
     Private Sub Timer_CLS()
+        If objDisplay_INFO IsNot Nothing Then objDisplay_INFO.Dispose()
         objDisplay_INFO = System.Drawing.Graphics.FromImage(objDisplayBitmap_INFO)
         objDisplay_INFO.FillRectangle(WhiteBrush, 0, 0, 240, 125)
         objDisplay_INFO.DrawImage(objDisplayBitmap_INFO, 0, 0)
@@ -233,11 +234,11 @@ Partial Public Class frmSuDoku
                     Else
 
                         Select Case dblGameScorePercent
-                            Case 0 To 0.24
+                            Case Is < 0.25
                                 GameScoreBrush.Color = Color.Red
-                            Case 0.25 To 0.49
+                            Case Is < 0.5
                                 GameScoreBrush.Color = Color.Orange
-                            Case 0.5 To 0.74
+                            Case Is < 0.75
                                 GameScoreBrush.Color = Color.LightGreen
                             Case 0.75 To 1
                                 GameScoreBrush.Color = Color.DarkGray
@@ -273,6 +274,8 @@ Partial Public Class frmSuDoku
         objImageStream = objAssembly.GetManifestResourceStream("SuDoku.MediaQVGA.gif")
         imgIcon = New Bitmap(objImageStream)
         objDisplay_INFO.DrawImage(imgIcon, 0, 0)
+        imgIcon.Dispose()
+        objImageStream.Dispose()
 
         Select Case strMediaStatus
             Case "PLAY"
