@@ -43,6 +43,7 @@ Partial Public Class frmSuDoku
                     ' Tiles are 17 pixels on an 18-pixel pitch, which leaves a 1-pixel gap. For b
                     ' = 3 and intIndex = 2 the source is x 413, y 343.
                     gr.DrawImage(bmpSource, New Rectangle(0, 0, 17, 17), New Rectangle(377 + (intIndex * 18), 307 + ((b - 1) * 18), 17, 17), GraphicsUnit.Pixel)
+                    gr.Dispose()
                     ' ------------------------------------------------------------------------------------
                     ' -- KEYPAD BUTTON
                     ' ------------------------------------------------------------------------------------
@@ -51,6 +52,7 @@ Partial Public Class frmSuDoku
                     ' In this branch the keypad buttons come from the same rectangles as the
                     ' number tiles, so both arrays hold identical images.
                     gr.DrawImage(bmpSource, New Rectangle(0, 0, 17, 17), New Rectangle(377 + (intIndex * 18), 307 + ((b - 1) * 18), 17, 17), GraphicsUnit.Pixel)
+                    gr.Dispose()
                 Next intIndex
             Next b
 
@@ -61,9 +63,11 @@ Partial Public Class frmSuDoku
             gr = Graphics.FromImage(Marker)
             ' The red marker strip sits 6 rows below the plain one, in the same columns.
             gr.DrawImage(bmpSource, New Rectangle(0, 0, 53, 5), New Rectangle(455, 284, 53, 5), GraphicsUnit.Pixel)
+            gr.Dispose()
             MarkerRed = New Bitmap(53, 5)
             gr = Graphics.FromImage(MarkerRed)
             gr.DrawImage(bmpSource, New Rectangle(0, 0, 53, 5), New Rectangle(455, 290, 53, 5), GraphicsUnit.Pixel)
+            gr.Dispose()
 
         Else
 
@@ -78,6 +82,7 @@ Partial Public Class frmSuDoku
                     ' The large tiles are 25 pixels on a 26-pixel pitch starting at y 1. For b = 9
                     ' and intIndex = 6 the source is x 533, y 209, ending at 557, 233.
                     gr.DrawImage(bmpSource, New Rectangle(0, 0, 25, 25), New Rectangle(377 + (intIndex * 26), 1 + ((b - 1) * 26), 25, 25), GraphicsUnit.Pixel)
+                    gr.Dispose()
                     ' ------------------------------------------------------------------------------------
                     ' -- KEYPAD BUTTON
                     ' ------------------------------------------------------------------------------------
@@ -86,6 +91,7 @@ Partial Public Class frmSuDoku
                     ' Keypad buttons are always cut from the 17-pixel set, whatever the size of
                     ' the number tiles.
                     gr.DrawImage(bmpSource, New Rectangle(0, 0, 17, 17), New Rectangle(377 + (intIndex * 18), 307 + ((b - 1) * 18), 17, 17), GraphicsUnit.Pixel)
+                    gr.Dispose()
                 Next intIndex
             Next b
 
@@ -96,11 +102,14 @@ Partial Public Class frmSuDoku
             gr = Graphics.FromImage(Marker)
             ' In the larger layout the red marker sits 8 rows below the plain one.
             gr.DrawImage(bmpSource, New Rectangle(0, 0, 71, 7), New Rectangle(377, 284, 71, 7), GraphicsUnit.Pixel)
+            gr.Dispose()
             MarkerRed = New Bitmap(71, 7)
             gr = Graphics.FromImage(MarkerRed)
             gr.DrawImage(bmpSource, New Rectangle(0, 0, 71, 7), New Rectangle(377, 292, 71, 7), GraphicsUnit.Pixel)
+            gr.Dispose()
 
         End If
+        bmpSource.Dispose()
     End Sub
     ''' <summary>
     ''' Cuts the board, highlight squares and status icons from the background skin, then derives
@@ -128,6 +137,7 @@ Partial Public Class frmSuDoku
             ' The smaller board is cut at (490,247), below the 237-pixel board, which starts at
             ' (490,0).
             gr.DrawImage(bmpSource, New Rectangle(0, 0, 167, 167), New Rectangle(490, 247, 167, 167), GraphicsUnit.Pixel)
+            gr.Dispose()
             ' ------------------------------------------------------------------------------------------------
             ' -- B U T T O N   I M A G E 
             ' ------------------------------------------------------------------------------------------------
@@ -136,24 +146,31 @@ Partial Public Class frmSuDoku
             ' The highlight squares lie in one row on an 86-pixel stride: x 56, 142, 228, 314,
             ' 400, 486, 572.
             gr.DrawImage(bmpSource, New Rectangle(0, 0, 17, 17), New Rectangle(56, 520, 17, 17), GraphicsUnit.Pixel)
+            gr.Dispose()
             HighlightSquareBackgroundOrange = New Bitmap(17, 17)
             gr = Graphics.FromImage(HighlightSquareBackgroundOrange)
             gr.DrawImage(bmpSource, New Rectangle(0, 0, 17, 17), New Rectangle(142, 520, 17, 17), GraphicsUnit.Pixel)
+            gr.Dispose()
             HighlightSquareBackgroundYellow = New Bitmap(17, 17)
             gr = Graphics.FromImage(HighlightSquareBackgroundYellow)
             gr.DrawImage(bmpSource, New Rectangle(0, 0, 17, 17), New Rectangle(228, 520, 17, 17), GraphicsUnit.Pixel)
+            gr.Dispose()
             HighlightSquareBackgroundGreen = New Bitmap(17, 17)
             gr = Graphics.FromImage(HighlightSquareBackgroundGreen)
             gr.DrawImage(bmpSource, New Rectangle(0, 0, 17, 17), New Rectangle(314, 520, 17, 17), GraphicsUnit.Pixel)
+            gr.Dispose()
             HighlightSquareBackgroundBlue = New Bitmap(17, 17)
             gr = Graphics.FromImage(HighlightSquareBackgroundBlue)
             gr.DrawImage(bmpSource, New Rectangle(0, 0, 17, 17), New Rectangle(400, 520, 17, 17), GraphicsUnit.Pixel)
+            gr.Dispose()
             HighlightSquareCrossOutRed = New Bitmap(17, 17)
             gr = Graphics.FromImage(HighlightSquareCrossOutRed)
             gr.DrawImage(bmpSource, New Rectangle(0, 0, 17, 17), New Rectangle(486, 520, 17, 17), GraphicsUnit.Pixel)
+            gr.Dispose()
             HighlightSquareCrossOutPurple = New Bitmap(17, 17)
             gr = Graphics.FromImage(HighlightSquareCrossOutPurple)
             gr.DrawImage(bmpSource, New Rectangle(0, 0, 17, 17), New Rectangle(572, 520, 17, 17), GraphicsUnit.Pixel)
+            gr.Dispose()
         Else
             ' ------------------------------------------------------------------------------------------------
             ' -- B O A R D   I M A G E 
@@ -161,6 +178,7 @@ Partial Public Class frmSuDoku
             Persistent3x3Background1 = New Bitmap(237, 237)
             gr = Graphics.FromImage(Persistent3x3Background1)
             gr.DrawImage(bmpSource, New Rectangle(0, 0, 237, 237), New Rectangle(490, 0, 237, 237), GraphicsUnit.Pixel)
+            gr.Dispose()
             ' ------------------------------------------------------------------------------------------------
             ' -- B U T T O N   I M A G E 
             ' ------------------------------------------------------------------------------------------------
@@ -168,24 +186,31 @@ Partial Public Class frmSuDoku
             gr = Graphics.FromImage(HighlightSquareBackgroundRed)
             ' The same 86-pixel stride as the small squares, but on row 491 and 25 pixels wide.
             gr.DrawImage(bmpSource, New Rectangle(0, 0, 25, 25), New Rectangle(56, 491, 25, 25), GraphicsUnit.Pixel)
+            gr.Dispose()
             HighlightSquareBackgroundOrange = New Bitmap(25, 25)
             gr = Graphics.FromImage(HighlightSquareBackgroundOrange)
             gr.DrawImage(bmpSource, New Rectangle(0, 0, 25, 25), New Rectangle(142, 491, 25, 25), GraphicsUnit.Pixel)
+            gr.Dispose()
             HighlightSquareBackgroundYellow = New Bitmap(25, 25)
             gr = Graphics.FromImage(HighlightSquareBackgroundYellow)
             gr.DrawImage(bmpSource, New Rectangle(0, 0, 25, 25), New Rectangle(228, 491, 25, 25), GraphicsUnit.Pixel)
+            gr.Dispose()
             HighlightSquareBackgroundGreen = New Bitmap(25, 25)
             gr = Graphics.FromImage(HighlightSquareBackgroundGreen)
             gr.DrawImage(bmpSource, New Rectangle(0, 0, 25, 25), New Rectangle(314, 491, 25, 25), GraphicsUnit.Pixel)
+            gr.Dispose()
             HighlightSquareBackgroundBlue = New Bitmap(25, 25)
             gr = Graphics.FromImage(HighlightSquareBackgroundBlue)
             gr.DrawImage(bmpSource, New Rectangle(0, 0, 25, 25), New Rectangle(400, 491, 25, 25), GraphicsUnit.Pixel)
+            gr.Dispose()
             HighlightSquareCrossOutRed = New Bitmap(25, 25)
             gr = Graphics.FromImage(HighlightSquareCrossOutRed)
             gr.DrawImage(bmpSource, New Rectangle(0, 0, 25, 25), New Rectangle(486, 491, 25, 25), GraphicsUnit.Pixel)
+            gr.Dispose()
             HighlightSquareCrossOutPurple = New Bitmap(25, 25)
             gr = Graphics.FromImage(HighlightSquareCrossOutPurple)
             gr.DrawImage(bmpSource, New Rectangle(0, 0, 25, 25), New Rectangle(572, 491, 25, 25), GraphicsUnit.Pixel)
+            gr.Dispose()
         End If
         ' ------------------------------------------------------------------------------------------------
         ' -- G A M E   S T A T U S 
@@ -195,18 +220,23 @@ Partial Public Class frmSuDoku
         ' The status icons and shields are cut from row 588 in both layouts, so they keep a fixed
         ' size of 14 pixels high.
         gr.DrawImage(bmpSource, New Rectangle(0, 0, 14, 14), New Rectangle(191, 588, 14, 14), GraphicsUnit.Pixel)
+        gr.Dispose()
         TimerPause = New Bitmap(14, 14)
         gr = Graphics.FromImage(TimerPause)
         gr.DrawImage(bmpSource, New Rectangle(0, 0, 14, 14), New Rectangle(229, 588, 14, 14), GraphicsUnit.Pixel)
+        gr.Dispose()
         Yang = New Bitmap(14, 14)
         gr = Graphics.FromImage(Yang)
         gr.DrawImage(bmpSource, New Rectangle(0, 0, 14, 14), New Rectangle(153, 588, 14, 14), GraphicsUnit.Pixel)
+        gr.Dispose()
         ' ------------------------------------------------------------------------------------------------
         ' -- S H I E L D S 
         ' ------------------------------------------------------------------------------------------------
         Shields = New Bitmap(73, 14)
         gr = Graphics.FromImage(Shields)
         gr.DrawImage(bmpSource, New Rectangle(0, 0, 73, 14), New Rectangle(1, 588, 73, 14), GraphicsUnit.Pixel)
+        gr.Dispose()
+        bmpSource.Dispose()
 
         ' ------------------------------------------------------------------------------------------------
         SetPenColors(0)
