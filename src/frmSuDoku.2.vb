@@ -75,7 +75,7 @@ Partial Public Class frmSuDoku
     stG = "g"
     RedBrush = New SolidBrush(Color.FromArgb(215, 0, 0))
     GreenBrush = New SolidBrush(Color.FromArgb(0, 215, 0))
-    BlueBrush = New SolidBrush(Color.FromArgb(0, 215, 0))
+    BlueBrush = New SolidBrush(Color.FromArgb(0, 0, 215))
     BlackBrush = New SolidBrush(Color.Black)
     CellBrush = New SolidBrush(Color.Black)
     DarkUserCellBrush = New SolidBrush(Color.FromArgb(100, 100, 100))
