@@ -398,15 +398,15 @@ Partial Public Class frmSuDoku
             Case Is = 0
             Case Is = 1
                 If Len(Entries) = 2 Then
-                    Entries = Strings.Left(Entries, 1)
                     Remainder = Strings.Right(Entries, 1)
+                    Entries = Strings.Left(Entries, 1)
                     CollectRemainder()
                     GuessType = 0
                 End If
             Case Is = 2
                 If Len(Entries) = 2 Then
-                    Entries = Strings.Right(Entries, 1)
                     Remainder = Strings.Left(Entries, 1)
+                    Entries = Strings.Right(Entries, 1)
                     CollectRemainder()
                     GuessType = 0
                 End If
