@@ -156,6 +156,7 @@ ItisZeroSoLeave:
             Next iXXXXXX
         End If
 
+        Dr1.Dispose() : Pe1.Dispose() : Pe2.Dispose()
         Return flgError
     End Function
     Private Function CheckColumnsForDuplicatesRoutine(ByVal ShowErrorsOnGrid As Boolean) As Boolean
@@ -213,6 +214,7 @@ ItisZeroSoLeave:
             Next iXXXXXX
         End If
 
+        Dr1.Dispose() : Pe1.Dispose() : Pe2.Dispose()
         Return flgError
     End Function
     Private Function CheckRowsForDuplicatesRoutine(ByVal ShowErrorsOnGrid As Boolean) As Boolean
@@ -269,6 +271,7 @@ ItisZeroSoLeave:
             Next iYYYYYY
         End If
 
+        Dr1.Dispose() : Pe1.Dispose() : Pe2.Dispose()
         Return flgError
     End Function
 #End Region
