@@ -346,7 +346,6 @@ Partial Public Class frmSuDoku
     ''' the timer and redraws. That is seven ticks per hint.
     ''' </summary>
     Private Sub timHighlight_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles timHighlight.Tick
-        Dim HighlightFont As New Font("Times New Roman", 14, FontStyle.Bold)
         GeneralStringWidth = objDisplay_Grid.MeasureString(HighlightInfo.Cell, CellFont)
         flgCurrentlyBusySoIgnoreUserRequest = True
         Select Case intNoOfHighlights
