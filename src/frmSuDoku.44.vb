@@ -54,6 +54,8 @@ Partial Public Class frmSuDoku
         Dim p_Blue As New Pen(System.Drawing.Color.FromArgb(225, 0, 0))
         Dim p_Orange As New Pen(System.Drawing.Color.FromArgb(225, 0, 0))
 
+        Try
+
         Dim j As Integer
         Dim intCandNo As Integer
         Dim a As Integer
@@ -1541,6 +1543,12 @@ Partial Public Class frmSuDoku
         Else
             HiddenTripletsExist = False
         End If
+
+        Finally
+            p_red.Dispose()
+            p_Blue.Dispose()
+            p_Orange.Dispose()
+        End Try
 
     End Function
 
