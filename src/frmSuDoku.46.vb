@@ -54,6 +54,7 @@ Partial Public Class frmSuDoku
         Dim pobjPen1 As New System.Drawing.Pen(Color.FromArgb(225, 0, 0))
         Dim pobjPen2 As New System.Drawing.Pen(Color.FromArgb(225, 0, 0))
         Dim pobjPen3 As New System.Drawing.Pen(Color.FromArgb(225, 0, 0))
+        Try
 
         ' Indexed directly by digit 1 to 9, and entry 0 is not used. After the count loop it
         ' holds, for each digit, how many empty cells of the current unit can take it.
@@ -2262,6 +2263,12 @@ Partial Public Class frmSuDoku
         Else
             Return False
         End If
+
+        Finally
+            pobjPen1.Dispose()
+            pobjPen2.Dispose()
+            pobjPen3.Dispose()
+        End Try
 
     End Function
 
