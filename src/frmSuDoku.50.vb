@@ -124,6 +124,7 @@ Partial Public Class frmSuDoku
         ' The drawing goes to the bitmap only. Assigning it to the picture box here is what puts
         ' the result on screen.
         picSuDokuGrid.Image = objDisplayBitmap_Grid
+        brush.Dispose()
     End Sub
 
     Private Sub frmSuDoku_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
