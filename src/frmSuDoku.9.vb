@@ -315,7 +315,7 @@ Partial Public Class frmSuDoku
 			flgPlayingForFirstTime = True
 		End Try
 		
-		Dim objWriter As System.IO.StreamWriter
+		Dim objWriter As System.IO.StreamWriter = Nothing
 		Try
 			' File.CreateText writes UTF-8 without a byte order mark and replaces any existing
 			' file.
@@ -472,6 +472,13 @@ Partial Public Class frmSuDoku
 			' Any failure while creating or writing is shown to the user and not rethrown, so the
 			' file may then hold only some of the fields.
 			MsgBox(e.Message)
+			If Not objWriter Is Nothing Then
+				Try
+					objWriter.Close()
+				Catch
+				End Try
+				objWriter = Nothing
+			End If
 		End Try
 		
 	End Sub
