@@ -755,7 +755,7 @@ Partial Public Class frmSuDoku
     ''' pointer parameters are raw IntPtr values, so IntPtr.Zero passes a null pointer for any that
     ''' are not used. A zero return means the process was not started.
     ''' </summary>
-    Public Declare Ansi Function CreateProcess Lib "Coredll" (ByVal pszImageName As String, ByVal pszCmdLine As String, ByVal psaProcess As IntPtr, ByVal psaThread As IntPtr, ByVal fInheritHandles As Boolean, ByVal fdwCreate As Integer, ByVal pvEnvironment As IntPtr, ByVal pszCurDir As IntPtr, ByVal psiStartInfo As IntPtr, ByVal pProcInfo As IntPtr) As Integer
+    Public Declare Unicode Function CreateProcess Lib "Coredll" (ByVal pszImageName As String, ByVal pszCmdLine As String, ByVal psaProcess As IntPtr, ByVal psaThread As IntPtr, ByVal fInheritHandles As Boolean, ByVal fdwCreate As Integer, ByVal pvEnvironment As IntPtr, ByVal pszCurDir As IntPtr, ByVal psiStartInfo As IntPtr, ByVal pProcInfo As IntPtr) As Integer
 
     ''' <summary>
     ''' The empty body never runs; the DllImport attribute sends every call to KernelIoControl in
