@@ -58,9 +58,19 @@ Public Class GameTests
     Public Sub AMediumGameFromBase234SolvesAndTakesAHint()
         Using g As New Game()
             g.SetFlag("LevelSelected", 2)
+            g.SetFlag("SymmetryType", "1")
             g.SetField("iRandomBase", 234)
+            ' Digits 5 and 2, then 3 and 6, change places; the grid is neither turned nor moved.
+            g.SetField("iRandom1", 2)
+            g.SetField("iRandom2", 5)
+            g.SetField("iTransform", 0)
             For Each stage As String In {"InitialiseSolverVariables", "CreateNewPuzzle", "ReadProblem", "SolveProblem", "UpdateOriginalFromSolver", "RefreshGridDisplay"}
                 g.Call(stage)
+            Next
+            Dim base As String = CStr(g.Call("UnscrambleBase", g.Call("GetBaseSuDoku", 234, 2)))
+            Dim swapped As Integer() = {0, 1, 5, 6, 4, 2, 3, 7, 8, 9}
+            For c As Integer = 0 To 80
+                If g.Fixed()(c Mod 9 + 1, c \ 9 + 1) = 1 Then Assert.Equal(swapped(CInt(base.Substring(c, 1))), g.Cells()(c Mod 9 + 1, c \ 9 + 1))
             Next
             Assert.True(Game.BreaksNoRule(g.Cells()))
             Dim solution As Byte(,) = CType(g.Field("OriginalSuDoku"), Byte(,))
