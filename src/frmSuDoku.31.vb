@@ -36,7 +36,6 @@ Partial Public Class frmSuDoku
     Private Sub AnimateRotate(ByVal strLeftOrRight As String)
         'Summary: Rotates the grid 90 degrees left or right
         flgBusySoDontDoTimerCalculations = True
-        Dim myFont As Font = New System.Drawing.Font("Times New Roman", 14, FontStyle.Bold)
         Dim ChartRadius(,) As Double
         Dim ChartRadAngleActual As Double
         Dim ChartRadAngleMaxActual(,) As Double
@@ -174,7 +173,6 @@ Partial Public Class frmSuDoku
     Private Sub AnimateFlip(ByVal strFlipOrMirror As String)
         'Sumamry: Will flip the grid vertically or horizontally
         flgBusySoDontDoTimerCalculations = True
-        Dim myFont As Font = New System.Drawing.Font("Times New Roman", 14, FontStyle.Bold)
         Dim ChartRadAngleActual As Double
         Dim ChartRadAngleMaxActual(,) As Double
 
