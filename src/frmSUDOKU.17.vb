@@ -227,8 +227,7 @@ Partial Public Class frmSuDoku
 
             i = iRandom2
             If i = 0 Then i = 5
-            _RANDOMSEED1 = iRandom1
-            iSwapA = _RANDOMSEED1 + 1
+            iSwapA = iRandom1 + 1
             iSwapB = i + 1
             ' iRandom1 + 1 and iRandom2 + 1 can reach 10, so 10 is mapped back to a digit to keep
             ' both swap values in 1..9.
@@ -241,13 +240,13 @@ Partial Public Class frmSuDoku
                     ' A swap goes through markers above 9 so that a cell changed by the first test
                     ' is not changed back by the second.
                     If NewGrid(xx, yy) = i Then NewGrid(xx, yy) = 1001
-                    If NewGrid(xx, yy) = _RANDOMSEED1 Then NewGrid(xx, yy) = 1002
+                    If NewGrid(xx, yy) = iRandom1 Then NewGrid(xx, yy) = 1002
                 Next yy
             Next xx
 
             For xx = 1 To 9
                 For yy = 1 To 9
-                    If NewGrid(xx, yy) = 1001 Then NewGrid(xx, yy) = _RANDOMSEED1
+                    If NewGrid(xx, yy) = 1001 Then NewGrid(xx, yy) = iRandom1
                     If NewGrid(xx, yy) = 1002 Then NewGrid(xx, yy) = i
                 Next yy
             Next xx

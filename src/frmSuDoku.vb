@@ -589,11 +589,6 @@ Partial Public Class frmSuDoku
     Private iTransform As Integer   'Stores the transform type that will be applied.
 
     Private flgPlayingForFirstTime As Boolean 'Stores if this is the first time the user instantiates the program.
-    ''' <summary>
-    ''' Arithmetic or member access on an Object field is late-bound at run time and boxes any
-    ''' number stored in it. Code that does this compiles only with Option Strict Off.
-    ''' </summary>
-    Private _RANDOMSEED1 As Object
     Private strProgramDirectory As String
     Private jsplit() As String 'Parsing string.
     Private stB, stC, stD As String
