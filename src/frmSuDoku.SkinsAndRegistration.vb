@@ -8,184 +8,184 @@ Partial Public Class frmSuDoku
         ' Every click is ignored while the form is loading or while another style change is
         ' running. The busy flag set here is cleared at the end of ProcessSkinComboStuff.
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         ' Choosing the skin that is already checked skips all the work.
         If SkinComboMenus(5).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(5)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo6(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(6).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(6)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo7(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(7).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(7)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo8(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(8).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(8)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo9(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(9).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(9)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo10(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(10).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(10)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo11(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(11).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(11)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo12(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(12).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(12)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo13(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(13).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(13)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo14(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(14).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(14)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo15(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(15).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(15)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo16(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(16).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(16)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo17(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(17).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(17)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo18(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(18).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(18)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo19(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(19).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(19)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo20(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(20).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(20)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo21(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(21).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(21)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo22(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(22).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(22)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo23(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(23).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(23)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo24(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(24).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(24)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo25(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(25).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(25)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo26(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(26).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(26)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo27(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(27).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(27)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo28(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(28).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(28)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo29(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(29).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(29)
 mExit:
     End Sub
     Private Sub mSelectSkinCombo30(ByVal sender As Object, ByVal e As System.EventArgs)
         If flgSuDokoLoading Or flgCurrentlyBusySoIgnoreUserRequest Then Exit Sub
-        flgCurrentlyBusySoIgnoreUserRequest = True
         If SkinComboMenus(30).Checked = True Then GoTo mExit
+        flgCurrentlyBusySoIgnoreUserRequest = True
         ProcessSkinComboStuff(30)
 mExit:
     End Sub

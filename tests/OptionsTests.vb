@@ -15,6 +15,9 @@ Public Class OptionsTests
             Item(g, "mnuBackgroundStyles", "Roman").PerformClick()
             Assert.True(Item(g, "mnuSkinPresets", "Roman").Checked)
             Assert.Equal("ForegroundNumbersRoman.gif", g.Flag("ForegroundFileName"))
+            ' Choosing a skin that is already ticked changes nothing and leaves the next choice free.
+            Dim fifth As MenuItem = CType(g.Field("SkinComboMenus"), MenuItem())(5)
+            fifth.PerformClick() : fifth.PerformClick()
             Item(g, "mnuSkinPresets", "Domino").PerformClick()
             Assert.Equal("BackgroundDomino.gif", g.Flag("BackgroundFileName"))
             Assert.False(Item(g, "mnuSkinPresets", "Roman").Checked)
