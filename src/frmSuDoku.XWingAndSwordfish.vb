@@ -700,7 +700,7 @@ Partial Public Class frmSuDoku
                                                 ' as found.
                                                 Dim flgSwordfishFound As Boolean = False
 
-                                                'Determine which condition is true, 1 of 4..
+                                                'Determine which condition is true, 1 of 6..
 
                                                 'First Condition
                                                 If CandCoord1_X = CandCoord5_X AndAlso CandCoord2_X = CandCoord3_X AndAlso _
@@ -737,6 +737,20 @@ Partial Public Class frmSuDoku
                                                     ' Reached by a layout such as row 1 in columns 5 and
                                                     ' 8, row 2 in columns 2 and 5, row 3 in columns 2
                                                     ' and 8, i.e. 5, 8, 2, 5, 2, 8.
+                                                    flgSwordfishFound = True
+                                                End If
+
+                                                'Fifth Condition
+                                                If CandCoord1_X = CandCoord3_X AndAlso CandCoord2_X = CandCoord5_X AndAlso _
+                                                CandCoord4_X = CandCoord6_X AndAlso CandCoord2_X > CandCoord1_X AndAlso _
+                                                CandCoord4_X > CandCoord2_X AndAlso CandCoord6_X > CandCoord5_X Then
+                                                    flgSwordfishFound = True
+                                                End If
+
+                                                'Sixth Condition
+                                                If CandCoord1_X = CandCoord6_X AndAlso CandCoord2_X = CandCoord4_X AndAlso _
+                                                CandCoord3_X = CandCoord5_X AndAlso CandCoord1_X > CandCoord3_X AndAlso _
+                                                CandCoord2_X > CandCoord1_X AndAlso CandCoord4_X > CandCoord5_X Then
                                                     flgSwordfishFound = True
                                                 End If
 
@@ -976,7 +990,7 @@ Partial Public Class frmSuDoku
                                             If FoundCandidate1 = FoundCandidate2 And FoundCandidate2 = FoundCandidate3 Then
                                                 Dim flgSwordfishFound As Boolean = False
 
-                                                'Determine which condition is true, 1 of 4..
+                                                'Determine which condition is true, 1 of 6..
 
                                                 'First Condition
                                                 If CandCoord1_Y = CandCoord5_Y AndAlso CandCoord2_Y = CandCoord3_Y AndAlso _
@@ -1008,6 +1022,20 @@ Partial Public Class frmSuDoku
                                                 If CandCoord1_Y = CandCoord4_Y AndAlso CandCoord2_Y = CandCoord6_Y AndAlso _
                                                 CandCoord3_Y = CandCoord5_Y AndAlso CandCoord1_Y > CandCoord3_Y AndAlso _
                                                 CandCoord2_Y > CandCoord4_Y AndAlso CandCoord1_Y > CandCoord5_Y Then
+                                                    flgSwordfishFound = True
+                                                End If
+
+                                                'Fifth Condition
+                                                If CandCoord1_Y = CandCoord3_Y AndAlso CandCoord2_Y = CandCoord5_Y AndAlso _
+                                                CandCoord4_Y = CandCoord6_Y AndAlso CandCoord2_Y > CandCoord1_Y AndAlso _
+                                                CandCoord4_Y > CandCoord2_Y AndAlso CandCoord6_Y > CandCoord5_Y Then
+                                                    flgSwordfishFound = True
+                                                End If
+
+                                                'Sixth Condition
+                                                If CandCoord1_Y = CandCoord6_Y AndAlso CandCoord2_Y = CandCoord4_Y AndAlso _
+                                                CandCoord3_Y = CandCoord5_Y AndAlso CandCoord1_Y > CandCoord3_Y AndAlso _
+                                                CandCoord2_Y > CandCoord1_Y AndAlso CandCoord4_Y > CandCoord5_Y Then
                                                     flgSwordfishFound = True
                                                 End If
 

@@ -101,6 +101,11 @@ Public Class HintTests
             Assert.True(Finds(Hint(g, "ctmHighlightSwordFish"), "42,62,56,66,47,57"))
             Assert.Empty(Hint(g, "ctmHighlightXWing"))
             Assert.Equal("No X-Wings were found.", g.Messages.Last())
+            ' A 6 in rows 1, 4 and 8 paired as columns 7-8, 7-9, 8-9; an 8 in columns 5, 6 and 8 paired as rows 3-5, 2-5, 2-3.
+            Import(g, "318-29--775-31-2-4--97-61--18729--4--641---3-2-3-6-8-164-8-53--8-59314--9316-2-5-")
+            Dim fish As List(Of HashSet(Of String)) = Hint(g, "ctmHighlightSwordFish")
+            Assert.True(Finds(fish, "71,81,74,94,88,98"))
+            Assert.True(Finds(fish, "53,55,62,65,82,83"))
             Import(g, "247---6--18--7--4--63--8719--198-5---3-4-21-84581379266--8--29---2-634-13-452-867")
             Assert.True(Finds(Hint(g, "ctmHighlightJellyfish"), "32,62,15,35,18,28,29,69"))
         End Using
