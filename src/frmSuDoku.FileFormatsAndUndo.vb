@@ -183,8 +183,9 @@ Partial Public Class frmSuDoku
             End If
         Next cY
 
-        ' Takes an "ALL" undo snapshot before the grid is cleared. Every rejection below then
-        ' calls UndoMove(False) to bring back the game that was in place.
+        ' Keeps the score, clock and game flags and takes an "ALL" undo snapshot before the grid is
+        ' cleared. Every rejection below then calls RestoreGameStatusAsEnteredWasInvalid to bring back
+        ' the game that was in place.
         SaveCurrentGameStatusInCaseEnteredInvalid()
 
         ClearTheGrid(False)
@@ -324,11 +325,21 @@ Partial Public Class frmSuDoku
         dblTIME = 0
         EnableTheGridToAllowGameplay()
     End Sub
+    ' The undo snapshot holds no score, clock or game flags, and an import clears those too.
+    Private FlagsBeforeEntry As ProgramFlags, dblGAMEScoreBeforeEntry, dblTIMEBeforeEntry As Double, flgORIGINALBeforeEntry As Boolean
     Private Sub SaveCurrentGameStatusInCaseEnteredInvalid()
         UpdateUndoHistory("", "ALL")
+        FlagsBeforeEntry = Flags : dblGAMEScoreBeforeEntry = dblGAMEScore : dblTIMEBeforeEntry = dblTIME : flgORIGINALBeforeEntry = flgORIGINAL
     End Sub
     Private Sub RestoreGameStatusAsEnteredWasInvalid()
         UndoMove(False)
+        dblGAMEScore = dblGAMEScoreBeforeEntry : dblTIME = dblTIMEBeforeEntry : flgORIGINAL = flgORIGINALBeforeEntry
+        Flags.MaxGameScoreAvailable = FlagsBeforeEntry.MaxGameScoreAvailable : Flags.TimerIsStopped = FlagsBeforeEntry.TimerIsStopped
+        Flags.GameFinishedSuDokuComplete = FlagsBeforeEntry.GameFinishedSuDokuComplete
+        ReadPseudoDatabase()
+        PseudoDB.f017_opt6 = CStr(dblGAMEScore)
+        If Flags.GameFinishedSuDokuComplete Then PseudoDB.f026_opt15 = "1" Else PseudoDB.f026_opt15 = "0"
+        WritePseudoDatabase()
     End Sub
     Private Sub UndoMove(ByVal WithSound As Boolean)
         ' Undo has nothing to restore unless the pointer is above 1. The pointer is moved back
@@ -534,6 +545,8 @@ Partial Public Class frmSuDoku
 
         ' 0 converts to False under Option Strict Off.
         flgORIGINAL = 0
+        ' The snapshot is taken before the arrays are zeroed, so the clear itself can be undone.
+        UpdateUndoHistory("", "ALL")
         ResetColors()
         ResetWorking()
         Flags.TimerIsStopped = True
@@ -541,8 +554,6 @@ Partial Public Class frmSuDoku
         ReadPseudoDatabase()
         PseudoDB.f013_opt2 = "1"
         WritePseudoDatabase()
-        ' The snapshot is taken before the arrays are zeroed, so the clear itself can be undone.
-        UpdateUndoHistory("", "ALL")
 
         Dim Cx, Cy As Integer
         For Cx = 1 To 9

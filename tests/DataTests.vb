@@ -38,6 +38,30 @@ Public Class DataTests
             File.WriteAllLines(text, rows.Take(8))
             g.Click("mnuImportSuDokuTextFile")
             Assert.Equal("SuDoku Text File format not recognised.", g.Messages.Last())
+
+            ' A file that breaks a rule is refused after the grid was cleared for it: the game comes
+            ' back with its marks, colours, score, clock and built-in flag, and later its finished state.
+            g.Click("mnuEasy")
+            Dim grid As String = g.Grid()
+            p = g.EmptyCell()
+            CType(g.Field("GridCellsCandidates"), Byte(,,))(p.X, p.Y, 4) = 1
+            CType(g.Field("GridCellsColor"), Byte(,))(p.X, p.Y) = 2
+            g.SetField("dblGAMEScore", 500.0) : g.SetField("dblTIME", 60.0)
+            File.WriteAllLines(text, {"11-------"}.Concat(Enumerable.Repeat("---------", 8)))
+            g.Click("mnuImportSuDokuTextFile")
+            Assert.Equal("Imported text file is not a valid SuDoku.", g.Messages.Last())
+            Assert.Equal(grid, g.Grid())
+            Assert.Equal(1, CInt(CType(g.Field("GridCellsCandidates"), Byte(,,))(p.X, p.Y, 4)))
+            Assert.Equal(2, CInt(CType(g.Field("GridCellsColor"), Byte(,))(p.X, p.Y)))
+            Assert.InRange(CDbl(g.Field("dblGAMEScore")), 495.0, 500.0)
+            Assert.InRange(CDbl(g.Field("dblTIME")), 60.0, 65.0)
+            Assert.True(CBool(g.Field("flgORIGINAL")))
+            Assert.False(CBool(g.Flag("TimerIsStopped")))
+            g.FillAllBut(p.X, p.Y) : g.MoveTo(p.X, p.Y)
+            g.Type(CChar(CStr(CType(g.Field("OriginalSuDoku"), Byte(,))(p.X, p.Y))))
+            g.Click("mnuImportSuDokuTextFile")
+            Assert.True(CBool(g.Flag("GameFinishedSuDokuComplete")))
+            Assert.Equal("1", Game.Settings()(26))
         End Using
     End Sub
 
