@@ -106,6 +106,11 @@ Public Class HintTests
             Dim fish As List(Of HashSet(Of String)) = Hint(g, "ctmHighlightSwordFish")
             Assert.True(Finds(fish, "71,81,74,94,88,98"))
             Assert.True(Finds(fish, "53,55,62,65,82,83"))
+            ' A 1 in rows 3, 5 and 6 paired as columns 7-9, 4-9, 4-7; a 5 in columns 1, 2 and 6 paired as rows 3-7, 3-9, 7-9.
+            Import(g, "----1-547912-5------7----9--4---39----5---47---6-4--35-3-8--7--6----13541-9-----8")
+            fish = Hint(g, "ctmHighlightSwordFish")
+            Assert.True(Finds(fish, "73,93,45,95,46,76"))
+            Assert.True(Finds(fish, "13,17,23,29,67,69"))
             Import(g, "247---6--18--7--4--63--8719--198-5---3-4-21-84581379266--8--29---2-634-13-452-867")
             Assert.True(Finds(Hint(g, "ctmHighlightJellyfish"), "32,62,15,35,18,28,29,69"))
         End Using
